@@ -6,11 +6,11 @@
 Public Class Form_Pusta
     Inherits Form
 
-    Public WithEvents SS_Gorny As New StatusStrip
-    Public WithEvents SS_Dolny As New StatusStrip
-    Public WithEvents TSL_Status As New ToolStripStatusLabel
-    Public WithEvents _Form_Opcje As New ContextMenuStrip
-    Private WithEvents TSB_Opcje As New ToolStripDropDownButton("Opcje")
+    Public SS_Gorny As New StatusStrip
+    Public SS_Dolny As New StatusStrip
+    Public TSL_Status As New ToolStripStatusLabel
+    Public _Form_Opcje As New ContextMenuStrip
+    Private TSB_Opcje As New ToolStripDropDownButton("Opcje")
 
     Public Sub New()
         SS_Gorny.Dock = DockStyle.Top

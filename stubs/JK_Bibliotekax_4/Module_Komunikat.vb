@@ -7,10 +7,12 @@ Public Module Module_Komunikat
     Public Sub JK_Komunikat(Tlo As JK_Funkcje_Graficzne._Tlo, Ikona As JK_Funkcje_Graficzne._Ikona, Tytul As String, Tekst As String)
         Dim Okno As New Form With {.Text = Tytul, .FormBorderStyle = FormBorderStyle.FixedToolWindow, .StartPosition = FormStartPosition.CenterScreen, .Size = New Size(420, 160), .TopMost = True, .ShowInTaskbar = False,
             .BackColor = If(Tlo = JK_Funkcje_Graficzne._Tlo.ttlo_Zielony, Color.PaleGreen, Color.LightYellow)}
-        Dim Etykieta As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter, .Text = Tekst.Replace("||", vbCrLf),
-            .Image = If(Ikona = JK_Funkcje_Graficzne._Ikona.ii_OstrzezenieBEZTLA, SystemIcons.Warning.ToBitmap(), Nothing), .ImageAlign = ContentAlignment.MiddleLeft}
+        Dim Etykieta As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter, .Text = Tekst.Replace("||", vbCrLf)}
         AddHandler Etykieta.Click, Sub() Okno.Close()
         Okno.Controls.Add(Etykieta)
+        If Ikona = JK_Funkcje_Graficzne._Ikona.ii_OstrzezenieBEZTLA Then
+            Okno.Controls.Add(New PictureBox With {.Dock = DockStyle.Left, .Width = 48, .SizeMode = PictureBoxSizeMode.CenterImage, .Image = SystemIcons.Warning.ToBitmap()})
+        End If
         Okno.Show()
     End Sub
 End Module
