@@ -109,6 +109,10 @@ Public Class Form1Tests
             Assert.False(f.Button_Zapisz.Enabled)
             Assert.False(Application.OpenForms.OfType(Of JK_Bibliotekax_4.JK_Progress).Any(Function(p) p.Visible))
             Assert.Empty(Wczytaj(f))
+            ' "All" lists them again, marked as exported.
+            K(f, "RadioButton_ALL").Checked = True
+            Assert.Equal(5, Wczytaj(f).Length)
+            Assert.All(CType(K(f, "DGV_Dok"), DataGridView).Rows.Cast(Of DataGridViewRow), Sub(r) Assert.Equal(1, CInt(r.Cells("DGV_Dok_Eksport").Value)))
         End Using
     End Sub
 
