@@ -9,7 +9,7 @@ Public Module Module_JK_Licencja
 
     Public ReadOnly Property _Licencja_Wersja As String
         Get
-            Return If(_Czy_Wersja_Demo, "DEMO", "")
+            Return "DEMO"
         End Get
     End Property
 End Module
