@@ -15,7 +15,7 @@ CREATE TABLE cdn.TraNag (
   TrN_TrNID int PRIMARY KEY, TrN_TypDokumentu int NOT NULL, TrN_Korekta int NOT NULL DEFAULT 0, TrN_ZwrId int,
   TrN_NumerPelny varchar(60) NOT NULL, TrN_NumerObcy varchar(60) NOT NULL DEFAULT '', TrN_Bufor smallint NOT NULL DEFAULT 0,
   TrN_Export int NOT NULL DEFAULT 0, TrN_MagZrdId int NOT NULL REFERENCES cdn.Magazyny, TrN_FPlId int NOT NULL REFERENCES cdn.FormyPlatnosci,
-  TrN_DataDok date NOT NULL, TrN_DataWys date NOT NULL, TrN_DataOpe date NOT NULL, TrN_DataKur date NOT NULL, TrN_Termin date NOT NULL,
+  TrN_DataDok date NOT NULL, TrN_DataWys date NOT NULL, TrN_DataOpe date NOT NULL, TrN_DataKur date NOT NULL, TrN_Termin date,
   TrN_PodID int NOT NULL, TrN_PodNazwa1 varchar(255) NOT NULL DEFAULT '', TrN_PodNazwa2 varchar(255) NOT NULL DEFAULT '',
   TrN_PodNazwa3 varchar(255) NOT NULL DEFAULT '', TrN_PodKraj varchar(40) NOT NULL DEFAULT 'Polska',
   TrN_PodWojewodztwo varchar(40) NOT NULL DEFAULT '', TrN_PodPowiat varchar(40) NOT NULL DEFAULT '', TrN_PodGmina varchar(40) NOT NULL DEFAULT '',
@@ -40,22 +40,22 @@ INSERT INTO cdn.Magazyny VALUES (1, 'MAG1', 'Magazyn główny', 'SPRZEDAŻ', 0),
 INSERT INTO cdn.FormyPlatnosci VALUES (1, 'gotówka'), (2, 'przelew');
 INSERT INTO cdn.Kontrahenci VALUES (1, 'ŻABKA'), (2, 'HURT');
 INSERT INTO cdn.Firma VALUES (1101, '5250001122'), (1119, 'FIRMA'), (1149, 'Kwiatowa'), (1150, '5'), (1151, '2'),
-  (1152, 'Warszawa'), (1153, '00-001'), (1156, 'Firma Testowa'), (1157, 'Sp. z o.o.');
+  (1152, 'Warszawa'), (1153, '00-001'), (1156, 'Firma "Testowa"'), (1157, 'Sp. z o.o.');
 
 INSERT INTO cdn.TraNag (TrN_TrNID, TrN_TypDokumentu, TrN_Korekta, TrN_ZwrId, TrN_NumerPelny, TrN_NumerObcy, TrN_Bufor, TrN_MagZrdId,
   TrN_FPlId, TrN_DataDok, TrN_DataWys, TrN_DataOpe, TrN_DataKur, TrN_Termin, TrN_PodID, TrN_PodNazwa1, TrN_PodUlica, TrN_PodNrDomu,
   TrN_PodNrLokalu, TrN_PodMiasto, TrN_PodKodPocztowy, TrN_PodNipE, TrN_RazemNetto, TrN_RazemVAT, TrN_RazemBrutto,
   TrN_RazemNettoWal, TrN_RazemVATWal, TrN_RazemBruttoWal, TrN_Waluta, TrN_KursL)
-SELECT v.id, v.typ, v.kor, v.zwr, v.nr, v.obcy, v.bufor, v.mag, v.fpl, m + v.dzien, m + v.dzien, m + v.dzien, m + v.dzien, m + v.dzien + 14,
+SELECT v.id, v.typ, v.kor, v.zwr, v.nr, v.obcy, v.bufor, v.mag, v.fpl, m + v.dzien, m + v.dzien, m + v.dzien - 1, m + v.dzien, m + v.dzien + 14,
   v.pod, v.nazwa, 'Polna', '1', v.lokal, 'Łódź', '90-001', '7270001122', v.netto, v.vat, v.netto + v.vat,
   round(v.netto / v.kurs, 2), round(v.vat / v.kurs, 2), round((v.netto + v.vat) / v.kurs, 2), v.waluta, v.kurs
 FROM (SELECT date_trunc('month', current_date)::date - 1 AS m) d,
   (VALUES (1, 302, 0, NULL, 'FS/1', '', 0, 1, 2, 2, 1, 'Żabka sklep', '2', 150.00, 27.00, '', 1.0),
           (2, 302, 1, 1, 'FSKOR/1', '', 0, 1, 2, 4, 1, 'Żabka sklep', '2', -10.00, -2.30, '', 1.0),
-          (3, 305, 0, NULL, 'PA/1', '', 0, 2, 1, 3, 2, 'Hurtownia Zbyt', '', 30.00, 5.10, '', 1.0),
-          (4, 305, 1, 3, 'PAKOR/1', '', 0, 2, 1, 5, 2, 'Hurtownia Zbyt', '', -10.00, -0.50, '', 1.0),
-          (5, 301, 0, NULL, 'FZ/1', 'F/77', 0, 1, 2, 6, 2, 'Hurtownia Zbyt', '', 473.00, 98.90, 'EUR', 4.3),
-          (6, 301, 1, 5, 'FZKOR/1', 'FK/3', 0, 2, 2, 7, 2, 'Hurtownia Zbyt', '', -53.00, -10.69, '', 1.0),
+          (3, 305, 0, NULL, 'PA/1', '', 0, 2, 1, 3, 2, 'Hurtownia "Zbyt"', '', 30.00, 5.10, '', 1.0),
+          (4, 305, 1, 3, 'PAKOR/1', '', 0, 2, 1, 5, 2, 'Hurtownia "Zbyt"', '', -10.00, -0.50, '', 1.0),
+          (5, 301, 0, NULL, 'FZ/1', 'F/77', 0, 1, 2, 6, 2, 'Hurtownia "Zbyt"', '', 473.00, 98.90, 'EUR', 4.3),
+          (6, 301, 1, 5, 'FZKOR/1', 'FK/3', 0, 2, 2, 7, 2, 'Hurtownia "Zbyt"', '', -53.00, -10.69, '', 1.0),
           (7, 302, 0, NULL, 'FS/2', '', 1, 1, 2, 8, 1, 'Żabka sklep', '2', 100.00, 23.00, '', 1.0),
           (8, 302, 0, NULL, 'FS/3', '', 0, 1, 2, 20, 1, 'Żabka sklep', '2', 100.00, 23.00, '', 1.0))
   AS v(id, typ, kor, zwr, nr, obcy, bufor, mag, fpl, dzien, pod, nazwa, lokal, netto, vat, waluta, kurs);

@@ -67,6 +67,10 @@ Public Class Form1Tests
             Kliknij(f, 0, 0)
             Assert.Equal("Rozpocznij eksport do pliku EPP (zaznaczonych dokumentów: 0)", f.Button_Zapisz.Text)
             Assert.False(f.Button_Zapisz.Enabled)
+            ' A tick on a list whose filters changed since loading does not allow saving.
+            K(f, "CheckBox_FZ").Checked = False
+            Kliknij(f, 0, 1)
+            Assert.False(f.Button_Zapisz.Enabled)
         End Using
     End Sub
 
@@ -77,6 +81,13 @@ Public Class Form1Tests
         Z_Folderem(Folder, Sub() f.Button_Zapisz.PerformClick())
         Plik = Directory.GetFiles(Folder).Single
         Return File.ReadAllLines(Plik, Win1250)
+    End Function
+
+    ''' <summary>The fields of an EPP line, quotes taken off.</summary>
+    Private Function Pola(Linia As String) As String()
+        Using Parser As New FileIO.TextFieldParser(New StringReader(Linia)) With {.Delimiters = {","}, .HasFieldsEnclosedInQuotes = True}
+            Return Parser.ReadFields
+        End Using
     End Function
 
     ''' <summary>The line after each [NAGLOWEK].</summary>
@@ -92,13 +103,17 @@ Public Class Form1Tests
             Dim Linie = Eksportuj(f, Plik)
             Assert.Matches("/Eksport z Optimy \(Wszystkie\) dnia \d{4}-\d\d-\d\d \d\d-\d\d-\d\d\.epp$", Plik)
             Assert.Equal("[INFO]", Linie(0))
-            Assert.StartsWith("""1.05"",0,1250,""JK_OPT2EPP"",""GT"",""FIRMA"",""Firma Testowa Sp. z o.o. "",""Warszawa"",""00-001"",""Kwiatowa 5 2 "",""5250001122"",""All"",""Wszystkie"",""Wszystkie magazyny"",,1," & Format(Dzien(1), "yyyyMMdd") & "000000," & Format(Dzien(10), "yyyyMMdd") & "000000,", Linie(1))
+            Assert.StartsWith("""1.05"",0,1250,""JK_OPT2EPP"",""GT"",""FIRMA"",""Firma """"Testowa"""" Sp. z o.o. "",""Warszawa"",""00-001"",""Kwiatowa 5 2 "",""5250001122"",""All"",""Wszystkie"",""Wszystkie magazyny"",,1," & Format(Dzien(1), "yyyyMMdd") & "000000," & Format(Dzien(10), "yyyyMMdd") & "000000,", Linie(1))
             Dim Nagl = Naglowki(Linie)
             Assert.Equal(5, Nagl.Length)
             Assert.Single(Nagl, Function(n) n.StartsWith("""FS"",0,0,1,,""SF"",""FS/1"",,,,,""ŻABKA"",""Żabka sklep"""))
             Assert.Single(Nagl, Function(n) n.StartsWith("""KFS"",0,0,2,,""SF"",""FSKOR/1"",""FS FS/1""      ," & Format(Dzien(2), "yyyyMMdd") & "000000,"))
             Assert.Single(Nagl, Function(n) n.StartsWith("""PA"",0,1,3,"))
-            Assert.Single(Nagl, Function(n) n.StartsWith("""FZ"",0,0,5,""FZ/1 (F/77)"",") AndAlso n.Contains(",""EUR"",4.3000,"))
+            Dim Fz = Nagl.Single(Function(n) n.StartsWith("""FZ"",0,0,5,""FZ/1 (F/77)"","))
+            Assert.Contains(",""EUR"",4.3000,", Fz)
+            ' A quote in the contractor's name is doubled, so the line keeps its fields.
+            Assert.Equal({"Hurtownia ""Zbyt""", "Hurtownia ""Zbyt""", "Łódź"}, Pola(Fz).Skip(12).Take(3))
+            Assert.Equal(62, Pola(Fz).Length)
             Assert.Single(Nagl, Function(n) n.StartsWith("""KFZ"",0,0,6,""FZKOR/1 (FK/3)"",""SF"",""FZKOR/1"",""FZ FZ/1""," & Format(Dzien(6), "yyyyMMdd") & "000000,"))
             ' One [ZAWARTOSC] line per VAT rate: rate, net, VAT, gross.
             Dim Fs1 = Array.FindIndex(Linie, Function(l) l.StartsWith("""FS"",0,0,1,"))
@@ -132,8 +147,36 @@ Public Class Form1Tests
             Assert.Contains(",""DETAL"",""SKLEP"",""Sklep Łódź"",,1,", Linie(1))
             Dim Nagl = Naglowki(Linie)
             Assert.Single(Nagl)
-            Assert.StartsWith("""ZW"",0,0,4,,""SF"",""PAKOR/1"",,,""PA PA/1""," & Format(Dzien(3), "yyyyMMdd") & "000000,,,,,,,""Detal""", Nagl(0))
+            ' The correction refers to the receipt where other corrections do, and has the date of
+            ' the document, not of the operation, where the others have it.
+            Dim Zw = Pola(Nagl(0))
+            Assert.Equal({"ZW", "0", "0", "4", "", "SF", "PAKOR/1", "PA PA/1", Format(Dzien(3), "yyyyMMdd") & "000000"}, Zw.Take(9))
+            Assert.Equal(62, Zw.Length)
+            Assert.Equal("Detal", Zw(18))
+            Assert.Equal({Format(Dzien(4), "yyyyMMdd") & "000000", Format(Dzien(5), "yyyyMMdd") & "000000"}, Zw.Skip(22).Take(2))
             Assert.Equal({4}, Wyslane())
+        End Using
+    End Sub
+
+    <Fact>
+    Sub Eksport_przerwany_bledem_zachowuje_zapisane_i_oddaje_okno()
+        Using f = Otworz()
+            ' A document with no payment date stops the export at that document.
+            JK_Bibliotekax_4.Module_JK_Tabele.Tabela_WykonajPolecenie("UPDATE cdn.TraNag SET TrN_Termin = NULL WHERE TrN_TrNID = 6", False, 0)
+            Try
+                Wczytaj(f)
+                Dim Folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)
+                Directory.CreateDirectory(Folder)
+                Assert.ThrowsAny(Of Exception)(Sub() Z_Folderem(Folder, Sub() f.Button_Zapisz.PerformClick()))
+                Dim Linie = File.ReadAllLines(Directory.GetFiles(Folder).Single, Win1250)
+                Assert.Equal("[INFO]", Linie(0))
+                Assert.Equal(Wyslane(), (From l In Linie Where l.Contains(",""SF"",") Select CInt(l.Split(","c)(3))).OrderBy(Function(i) i).ToArray)
+                Assert.DoesNotContain(6, Wyslane())
+                Assert.True(f.Enabled)
+                Assert.False(Application.OpenForms.OfType(Of JK_Bibliotekax_4.JK_Progress).Any(Function(p) p.Visible))
+            Finally
+                JK_Bibliotekax_4.Module_JK_Tabele.Tabela_WykonajPolecenie("UPDATE cdn.TraNag SET TrN_Termin = TrN_DataDok + 14 WHERE TrN_TrNID = 6", False, 0)
+            End Try
         End Using
     End Sub
 
