@@ -170,7 +170,7 @@ Public Class Form1Tests
                 Assert.ThrowsAny(Of Exception)(Sub() Z_Folderem(Folder, Sub() f.Button_Zapisz.PerformClick()))
                 Dim Linie = File.ReadAllLines(Directory.GetFiles(Folder).Single, Win1250)
                 Assert.Equal("[INFO]", Linie(0))
-                Assert.Equal(Wyslane(), (From l In Linie Where l.Contains(",""SF"",") Select CInt(l.Split(","c)(3))).OrderBy(Function(i) i).ToArray)
+                Assert.Equal(Wyslane(), (From l In Linie Where l.Contains(",""SF"",") Select CInt(Pola(l)(3))).OrderBy(Function(i) i).ToArray)
                 Assert.DoesNotContain(6, Wyslane())
                 Assert.True(f.Enabled)
                 Assert.False(Application.OpenForms.OfType(Of JK_Bibliotekax_4.JK_Progress).Any(Function(p) p.Visible))
