@@ -168,7 +168,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_NEW.CheckedChanged
+    Private Sub RadioButton_NEW_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_NEW.CheckedChanged
         If _load = True Then Exit Sub
         ' In "new only" mode the query returns no Eksport column, so both checkbox columns are
         ' hidden.
@@ -180,7 +180,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_ALL.CheckedChanged
+    Private Sub RadioButton_ALL_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_ALL.CheckedChanged
         If _load = True Then Exit Sub
         DGV_Dok.Columns("DGV_Dok_wyslij").Visible = False
         ' In "all" mode the exported flag is shown but rows cannot be ticked.
@@ -191,7 +191,7 @@ Public Class Form1
         Button_Zapisz.Enabled = False
     End Sub
     '
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Check.CheckedChanged
+    Private Sub RadioButton_Check_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton_Check.CheckedChanged
         If _load = True Then Exit Sub
         ' In "checked" mode both the tick column and the exported flag are shown.
         DGV_Dok.Columns("DGV_Dok_wyslij").Visible = True
