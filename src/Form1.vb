@@ -374,7 +374,7 @@ Public Class Form1
         '
         Dim NazwaMagazynu As String = ComboBox_Magazyny.Text
         Dim MagRejestr As String = "All"
-        Dim MagWazwa As String = "Wszystkie magazyny"
+        Dim MagNazwa As String = "Wszystkie magazyny"
         '
         Dim DokumentyId As String = ""
         If RadioButton_Check.Checked = True Then
@@ -383,31 +383,31 @@ Public Class Form1
             Next
         End If
         '
-        Dim Dani() As DataRow
+        Dim Dane() As DataRow
         If RadioButton_Magazyn_ALL.Checked = True Then
             ' With all warehouses selected, rows with an empty Mag_Symbol are dropped. DokumentyId
             ' is filled only in "checked" mode; when it is empty, every loaded row passes.
-            Dani = _Dokumenty.Select("Mag_Symbol <> ''" & IIf(DokumentyId.Trim <> "", " and Trn_TrnID in (" & DokumentyId & ")", ""))
+            Dane = _Dokumenty.Select("Mag_Symbol <> ''" & IIf(DokumentyId.Trim <> "", " and Trn_TrnID in (" & DokumentyId & ")", ""))
             NazwaMagazynu = "Wszystkie"
         Else
             ' This uses the combo text at save time. Any combo change after loading disables
             ' saving until a reload, so the text still matches the filter _Dokumenty was loaded
             ' with.
-            Dani = _Dokumenty.Select("Mag_Symbol = '" & NazwaMagazynu.Replace("'", "''") & "'" & IIf(DokumentyId.Trim <> "", " and Trn_TrnID in (" & DokumentyId & ")", ""))
-            Dim tmp As DataTable = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("Mag_Rejestr, Mag_Nazwa", "cdn.Magazyny", "Mag_Symbol = '" & NazwaMagazynu.Replace("'", "''") & "'", "", False, 0)
-            ' Rows(0) requires the chosen symbol to exist in cdn.Magazyny. MagRejestr and MagWazwa
+            Dane = _Dokumenty.Select("Mag_Symbol = '" & NazwaMagazynu.Replace("'", "''") & "'" & IIf(DokumentyId.Trim <> "", " and Trn_TrnID in (" & DokumentyId & ")", ""))
+            Dim Magazyn As DataTable = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("Mag_Rejestr, Mag_Nazwa", "cdn.Magazyny", "Mag_Symbol = '" & NazwaMagazynu.Replace("'", "''") & "'", "", False, 0)
+            ' Rows(0) requires the chosen symbol to exist in cdn.Magazyny. MagRejestr and MagNazwa
             ' keep their "All" defaults only in the all-warehouses branch.
-            MagRejestr = tmp.Rows(0).Item("Mag_Rejestr")
-            MagWazwa = tmp.Rows(0).Item("Mag_Nazwa")
+            MagRejestr = Magazyn.Rows(0).Item("Mag_Rejestr")
+            MagNazwa = Magazyn.Rows(0).Item("Mag_Nazwa")
         End If
         '
         Dim DataOd As String = Format(DateTimePicker1.Value, "yyyyMMdd000000")
         Dim DataDo As String = Format(DateTimePicker2.Value, "yyyyMMdd000000")
         '
         Dim ApplicationName As String = My.Application.Info.AssemblyName
-        Dim SaveFileDialog2 As New FolderBrowserDialog
+        Dim FolderDialog As New FolderBrowserDialog
         ' If the folder dialog is cancelled, no file is written and nothing is recorded.
-        If SaveFileDialog2.ShowDialog = DialogResult.OK Then
+        If FolderDialog.ShowDialog = DialogResult.OK Then
             Me.Enabled = False
             JK_Progres.Label.Text = "Eksport dokumentów..."
             JK_Bibliotekax_4.module_jk_progres.JK_Progres_Pokaz_Center_Form(Me, JK_Progres)
@@ -415,17 +415,17 @@ Public Class Form1
             ' to the same folder overwrite each other. The file is opened with overwrite mode. The
             ' windows-1250 encoding matches the 1250 code page written in the [INFO] line. The
             ' "yyy" format prints the full four-digit year.
-            Dim _TextWriter As TextWriter = New StreamWriter((JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(SaveFileDialog2.SelectedPath, "\") & "Eksport z Optimy (" & NazwaMagazynu & ") dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".epp").ToString(), False, System.Text.Encoding.GetEncoding("windows-1250"))
+            Dim _TextWriter As TextWriter = New StreamWriter((JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(FolderDialog.SelectedPath, "\") & "Eksport z Optimy (" & NazwaMagazynu & ") dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".epp").ToString(), False, System.Text.Encoding.GetEncoding("windows-1250"))
             Dim tempwr As String = ""
             ' Whatever stops the loop, the documents written so far reach the file and the window
             ' is given back; the end message is shown only after a complete export.
             Try
 
             _TextWriter.WriteLine("[INFO]")
-            _TextWriter.WriteLine("""1.05"",0,1250,""" & ApplicationName & """,""GT"",""" & FirIII & """,""" & AdresF1 & """,""" & AdresF2 & """,""" & AdresF3 & """,""" & AdresF4 & """,""" & Nazwa1101 & """,""" & MagRejestr & """,""" & NazwaMagazynu & """,""" & MagWazwa & """,,1," & DataOd & "," & DataDo & ",""Szef""," & Format(Now, "yyyyMMddHHmmss") & ",""Polska"",""PL"",,0")
+            _TextWriter.WriteLine("""1.05"",0,1250,""" & ApplicationName & """,""GT"",""" & FirIII & """,""" & AdresF1 & """,""" & AdresF2 & """,""" & AdresF3 & """,""" & AdresF4 & """,""" & Nazwa1101 & """,""" & MagRejestr & """,""" & NazwaMagazynu & """,""" & MagNazwa & """,,1," & DataOd & "," & DataDo & ",""Szef""," & Format(Now, "yyyyMMddHHmmss") & ",""Polska"",""PL"",,0")
             _TextWriter.WriteLine("")
             '
-            For Each row As DataRow In Dani
+            For Each row As DataRow In Dane
                 JK_Progres.Label.Text = "Eksport dokumentu: " & row("TrN_NumerPelny")
                 Application.DoEvents()
                 '
@@ -435,10 +435,10 @@ Public Class Form1
                 Dim DataKor As Object = Nothing
                 ' ZnakZml and DataKor describe the document this one corrects. Only correction
                 ' branches use them. With no match, ZnakZml stays "".
-                Dim IdDokumentyKorygowanych As DataTable = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("TrN_NumerPelny, TrN_DataDok", "CDN.TraNag", "(TrN_TrNID = " & JK_Bibliotekax_4.Module_JK_Funkcje.JK_Null(row("TrN_ZwrId"), -1) & ")", "", False, 0)
-                If IdDokumentyKorygowanych.Rows.Count > 0 Then
-                    ZnakZml = IdDokumentyKorygowanych.Rows(0).Item("TrN_NumerPelny")
-                    DataKor = IdDokumentyKorygowanych.Rows(0).Item("TrN_DataDok")
+                Dim DokumentyKorygowane As DataTable = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("TrN_NumerPelny, TrN_DataDok", "CDN.TraNag", "(TrN_TrNID = " & JK_Bibliotekax_4.Module_JK_Funkcje.JK_Null(row("TrN_ZwrId"), -1) & ")", "", False, 0)
+                If DokumentyKorygowane.Rows.Count > 0 Then
+                    ZnakZml = DokumentyKorygowane.Rows(0).Item("TrN_NumerPelny")
+                    DataKor = DokumentyKorygowane.Rows(0).Item("TrN_DataDok")
                 End If
                 '
                 Dim TrN_PodIDSymbol As String = ""
@@ -525,7 +525,7 @@ Public Class Form1
             Me.Enabled = True
             End Try
             '
-            JK_Bibliotekax_4.Module_Komunikat.JK_Komunikat(JK_Bibliotekax_4.JK_Funkcje_Graficzne._Tlo.ttlo_Zielony, JK_Bibliotekax_4.JK_Funkcje_Graficzne._Ikona.ii_OstrzezenieBEZTLA, "", "||Zakończono eksport dokumentów.||Dokumenty zapisano w " & JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(SaveFileDialog2.SelectedPath, "\"))
+            JK_Bibliotekax_4.Module_Komunikat.JK_Komunikat(JK_Bibliotekax_4.JK_Funkcje_Graficzne._Tlo.ttlo_Zielony, JK_Bibliotekax_4.JK_Funkcje_Graficzne._Ikona.ii_OstrzezenieBEZTLA, "", "||Zakończono eksport dokumentów.||Dokumenty zapisano w " & JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(FolderDialog.SelectedPath, "\"))
 
 
         End If
