@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms
-Imports Microsoft.Win32
 Public Class Form1
     '
     Private JK_Progres As New JK_Bibliotekax_4.JK_Progress
@@ -19,7 +17,7 @@ Public Class Form1
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         JK_Bibliotekax_4.JK_Module1.MyApp_Par_Dodatkowe.AddNew("Eksportuj dokumenty od dnia", "2018-01-01")
-        JK_Bibliotekax_4.JK_Funkcje_Graficzne.JK_Dodaj_Handler_MouseEnter_Leave(CType(Me, System.Windows.Forms.Control))
+        JK_Bibliotekax_4.JK_Funkcje_Graficzne.JK_Dodaj_Handler_MouseEnter_Leave(Me)
         JK_Bibliotekax_4.Module_JK_Tabele._Wspolpraca_Z_Optima = True
         JK_Bibliotekax_4.Module_JK_Tabele._Sprawdzac_Wersje = True
         JK_Bibliotekax_4.JK_Module1._Bledy_Do_Komunikatu = False
@@ -100,10 +98,10 @@ Public Class Form1
     '
     Private Sub Button_Wczytaj_Click(sender As Object, e As EventArgs) Handles Button_Wczytaj.Click
         Call Wczytaj_Dane()
-        Button_Wczytaj.Image = My.Resources.Resources.PIORUN
+        Button_Wczytaj.Image = My.Resources.PIORUN
         ' In "checked" mode the save button stays disabled after loading until a row is ticked in
         ' DGV_Dok_CellClick.
-        Button_Zapisz.Enabled = IIf(RadioButton_Check.Checked = True, False, True)
+        Button_Zapisz.Enabled = Not RadioButton_Check.Checked
         GroupBox5.ForeColor = Color.Black
         GroupBox5.Text = "Dokumenty"
     End Sub
@@ -415,7 +413,7 @@ Public Class Form1
             ' to the same folder overwrite each other. The file is opened with overwrite mode. The
             ' windows-1250 encoding matches the 1250 code page written in the [INFO] line. The
             ' "yyy" format prints the full four-digit year.
-            Dim _TextWriter As TextWriter = New StreamWriter((JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(FolderDialog.SelectedPath, "\") & "Eksport z Optimy (" & NazwaMagazynu & ") dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".epp").ToString(), False, System.Text.Encoding.GetEncoding("windows-1250"))
+            Dim _TextWriter As TextWriter = New StreamWriter(JK_Bibliotekax_4.Module_JK_Funkcje.JK_LastChar(FolderDialog.SelectedPath, "\") & "Eksport z Optimy (" & NazwaMagazynu & ") dnia " & Format(Now, "yyy-MM-dd HH-mm-ss") & ".epp", False, System.Text.Encoding.GetEncoding("windows-1250"))
             Dim tempwr As String = ""
             ' Whatever stops the loop, the documents written so far reach the file and the window
             ' is given back; the end message is shown only after a complete export.
@@ -496,11 +494,10 @@ Public Class Form1
                 Dim VatElem As DataTable = JK_Bibliotekax_4.Module_JK_Tabele.Tabela_Select("TrE_Stawka, SUM(TrE_WartoscNetto) AS TrE_WartoscNetto, SUM(TrE_WartoscBrutto) AS TrE_WartoscBrutto", "CDN.TraElem", "(TrE_TrNId = " & row("TrN_TrNID") & ") GROUP BY TrE_Stawka", "", False, 0)
 
                 For Each VatRow As DataRow In VatElem.Rows()
-                    tempwr = ""
                     tempwr = """" & CInt(VatRow("TrE_Stawka")) & """," & VatRow("TrE_Stawka").ToString.Replace(",", ".") & ","
                     tempwr &= VatRow("TrE_WartoscNetto").ToString.Replace(",", ".") & ","
                     tempwr &= (VatRow("TrE_WartoscBrutto") - VatRow("TrE_WartoscNetto")).ToString.Replace(",", ".") & ","
-                    tempwr &= VatRow("TrE_WartoscBrutto").ToString.Replace(",", ".") & "" 'vat
+                    tempwr &= VatRow("TrE_WartoscBrutto").ToString.Replace(",", ".")
                     _TextWriter.WriteLine(tempwr)
                 Next
                 _TextWriter.WriteLine("")
